@@ -69,15 +69,6 @@ Public Class FirmwareUpdaterTests
     End Sub
 
     <Fact>
-    Public Sub UpdateOpensTheChosenPort()
-        Dim window = ShownWindow()
-        window.cb_com.SelectedIndex = window.cb_com.Items.Add("/dev/ttyNoBoard")
-        Press(window.btn_update, window)
-        Assert.Equal("/dev/ttyNoBoard", window.COM.PortName)
-        window.Close()
-    End Sub
-
-    <Fact>
     Public Sub OpenShowsTheChosenFirmwareFile()
         Dim window = ShownWindow()
         Dim firmware As String = Path.GetTempFileName
@@ -88,10 +79,11 @@ Public Class FirmwareUpdaterTests
     End Sub
 
     <Fact>
-    Public Sub UpdateSaysItIsDoneAndEnablesItselfAgain()
+    Public Sub UpdateOpensTheChosenPortSaysItIsDoneAndEnablesItselfAgain()
         Dim window = ShownWindow()
         window.cb_com.SelectedIndex = window.cb_com.Items.Add("/dev/ttyNoBoard")
         Assert.Equal({"Info: 更新は完了しました。 (更新 enabled: False)"}, Press(window.btn_update, window))
+        Assert.Equal("/dev/ttyNoBoard", window.COM.PortName)
         Assert.True(window.btn_update.Enabled)
         window.Close()
     End Sub
