@@ -24,7 +24,7 @@ Public Class fm_FirmwareUpdater
     'Com selected
     Private Sub cb_com_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_com.SelectedIndexChanged
         Try
-            If cb_com.SelectedText.Equals(notConn) Then
+            If cb_com.SelectedItem.ToString.Equals(notConn) Then
                 Return
             End If
             COMPort = cb_com.SelectedItem.ToString
@@ -70,6 +70,7 @@ Public Class fm_FirmwareUpdater
             ' listed.
             Thread.Sleep(1000)
             ' Windowsに登録されているドライブの情報を取得
+            Dim copied As Boolean = False
             For Each drive As IO.DriveInfo In IO.DriveInfo.GetDrives
                 'ドライブの種類・準備ができているか・ドライブ形式　を見てPicoのマウントドライブを探す
                 If drive.DriveType = IO.DriveType.Removable AndAlso drive.IsReady AndAlso (drive.DriveFormat = "FAT" And drive.VolumeLabel = "RPI-RP2") Then
@@ -78,12 +79,17 @@ Public Class fm_FirmwareUpdater
                     ' CopyTo without overwrite throws if the file already exists on the drive, and
                     ' the outer Catch shows that error.
                     file.CopyTo(drive.Name & "\" & Path.GetFileName(fileName))
+                    copied = True
 
                     ' Only the first matching drive is written to.
                     Exit For
                 End If
             Next
-            MsgBox("更新は完了しました。", MsgBoxStyle.Information, "Info")
+            If copied Then
+                MsgBox("更新は完了しました。", MsgBoxStyle.Information, "Info")
+            Else
+                MsgBox("RPI-RP2 ドライブが見つからないため、更新できませんでした。", , "Error")
+            End If
 
         Catch ex As Exception
             MsgBox(ex.Message, , "Error")

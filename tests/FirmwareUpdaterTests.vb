@@ -79,10 +79,10 @@ Public Class FirmwareUpdaterTests
     End Sub
 
     <Fact>
-    Public Sub UpdateOpensTheChosenPortSaysItIsDoneAndEnablesItselfAgain()
+    Public Sub UpdateOpensTheChosenPortSaysNoDriveWasFoundAndEnablesItselfAgain()
         Dim window = ShownWindow()
         window.cb_com.SelectedIndex = window.cb_com.Items.Add("/dev/ttyNoBoard")
-        Assert.Equal({"Info: 更新は完了しました。 (更新 enabled: False)"}, Press(window.btn_update, window))
+        Assert.Equal({"Error: RPI-RP2 ドライブが見つからないため、更新できませんでした。 (更新 enabled: False)"}, Press(window.btn_update, window))
         Assert.Equal("/dev/ttyNoBoard", window.COM.PortName)
         Assert.True(window.btn_update.Enabled)
         window.Close()
@@ -94,7 +94,7 @@ Public Class FirmwareUpdaterTests
         Dim boxes = Press(window.btn_update, window)
         Assert.Equal(2, boxes.Count)
         Assert.StartsWith("Error Uploda Mode: ", boxes(0))
-        Assert.Equal("Info: 更新は完了しました。 (更新 enabled: False)", boxes(1))
+        Assert.Equal("Error: RPI-RP2 ドライブが見つからないため、更新できませんでした。 (更新 enabled: False)", boxes(1))
         window.Close()
     End Sub
 
