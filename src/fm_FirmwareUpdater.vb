@@ -48,7 +48,6 @@ Public Class fm_FirmwareUpdater
     'アップデートボタンを押したときの処理
     Private Sub btn_update_Click(sender As Object, e As EventArgs) Handles btn_update.Click
         Try
-            '１分割処理
             btn_update.Enabled = False
             'アップロードモードにする
             Try
